@@ -2,6 +2,18 @@ Partial Public Class frmPrireBex
     Inherits System.Windows.Forms.Form
 
 
+    Private Sub frmPrireBex_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        Try
+
+            lblDisplay.Text = "0"
+
+            ' READ THE SAVED LANGUAGE (ENGLISH WITHOUT A SETTINGS FILE)
+            GetLanguageSettings()
+        Catch ex As Exception
+            DisplayError(ex.Message.ToString())
+        End Try
+    End Sub
+
     Private Sub frmPrireBex_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
 

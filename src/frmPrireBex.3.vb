@@ -497,6 +497,126 @@ Partial Public Class frmPrireBex
         End Try
 
     End Sub
+    Private Sub btn_Num_Click(ByVal sender As System.Object, _
+        ByVal e As System.EventArgs) Handles btn_Num_0.Click, btn_Num_1.Click, btn_Num_2.Click, btn_Num_3.Click, _
+            btn_Num_4.Click, btn_Num_5.Click, btn_Num_6.Click, btn_Num_7.Click, btn_Num_8.Click, btn_Num_9.Click
+
+        Try
+            If lblDisplay.ForeColor <> Color.Red Then
+                ' After a result, an operator or a unit the digit starts a new number.
+                If Status Then
+                    lblDisplay.Text = CType(sender, Button).Text
+                    Status = False
+                ElseIf lblDisplay.Text = "0" Then
+                    lblDisplay.Text = CType(sender, Button).Text
+                ElseIf CheckLblDisplayLength() Then
+                    lblDisplay.Text = lblDisplay.Text & CType(sender, Button).Text
+                End If
+                If mnuDigitGrouping.Checked Then lblDisplay.Text = AddigitGrouping(RemoveDigitGrouping(lblDisplay.Text))
+            End If
+
+            lblDisplay.Focus()
+
+        Catch ex As Exception
+            DisplayError(ex.Message.ToString)
+        End Try
+
+    End Sub
+    Private Sub btnNumPeriod_Click(ByVal sender As System.Object, _
+        ByVal e As System.EventArgs) Handles btnNumPeriod.Click
+
+        Try
+            ' One point a number; EXP leaves period True so the exponent stays whole.
+            If lblDisplay.ForeColor <> Color.Red And Not period Then
+                If Status Then
+                    lblDisplay.Text = "0."
+                    Status = False
+                ElseIf CheckLblDisplayLength() Then
+                    lblDisplay.Text = lblDisplay.Text & "."
+                End If
+                period = True
+            End If
+
+            lblDisplay.Focus()
+
+        Catch ex As Exception
+            DisplayError(ex.Message.ToString)
+        End Try
+
+    End Sub
+    Private Sub btn_Operator_Add_Click(ByVal sender As System.Object, _
+            ByVal e As System.EventArgs) Handles btn_Operator_Add.Click
+
+        Try
+
+            If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
+
+                If bCloseBracket Then
+                    sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ")) +"
+                Else
+                    sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ") +"
+                End If
+                Status = True
+                period = False
+                bCloseBracket = False
+
+            End If
+
+            lblDisplay.Focus()
+
+        Catch ex As Exception
+            DisplayError(ex.Message.ToString)
+        End Try
+
+    End Sub
+    Private Sub btnnumSign_Click(ByVal sender As System.Object, _
+        ByVal e As System.EventArgs) Handles btnnumSign.Click
+
+        Try
+            If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
+                If lblDisplay.Text.StartsWith("-") Then
+                    lblDisplay.Text = lblDisplay.Text.Substring(1)
+                Else
+                    lblDisplay.Text = "-" & lblDisplay.Text
+                End If
+            End If
+
+            lblDisplay.Focus()
+
+        Catch ex As Exception
+            DisplayError(ex.Message.ToString)
+        End Try
+
+    End Sub
+    Private Sub btnpercentage_Click(ByVal sender As System.Object, _
+        ByVal e As System.EventArgs) Handles btnpercentage.Click
+
+        Try
+            If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
+
+                If sFormula = "" Then
+                    Temp = Val(Trim(lblDisplay.Text))
+                    Temp = Temp / 100
+                    lblDisplay.Text = Temp
+                Else
+                    If bCloseBracket Then
+                        sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & "/100))"
+                    Else
+                        sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & "/100)"
+                    End If
+                End If
+                bCloseBracket = False
+                period = False
+                Status = True
+            End If
+
+            lblDisplay.Focus()
+
+        Catch ex As Exception
+            DisplayError(ex.Message.ToString)
+        End Try
+
+    End Sub
     Private Sub btnInch_Click(ByVal sender As System.Object, _
         ByVal e As System.EventArgs) Handles btnInch.Click
 

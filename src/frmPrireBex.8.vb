@@ -528,6 +528,19 @@ Partial Public Class frmPrireBex
 #End Region
 
 #Region "GENERAL PURPOSE ROUTINES"
+    ''' <summary>
+    ''' Marks a unit button as the unit in use: white, flat and disabled. The MakeButton colour
+    ''' routines undo it.
+    ''' </summary>
+    Private Sub MakeButtonWhite(ByVal btn As Button)
+        Try
+            btn.BackColor = Color.White
+            btn.FlatStyle = FlatStyle.Flat
+            btn.Enabled = False
+        Catch ex As Exception
+            DisplayError(ex.Message.ToString)
+        End Try
+    End Sub
 #End Region
 
 End Class

@@ -172,6 +172,19 @@ Partial Public Class frmPrireBex
     End Sub
 
     Private Sub mnuDigitGrouping_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDigitGrouping.Click
+        Try
+            ' The item checks itself on click, so Checked already tells the wanted view.
+            If Me.lblDisplay.ForeColor <> Color.Red Then
+                If mnuDigitGrouping.Checked Then
+                    Me.lblDisplay.Text = AddigitGrouping(RemoveDigitGrouping(Me.lblDisplay.Text))
+                Else
+                    Me.lblDisplay.Text = RemoveDigitGrouping(Me.lblDisplay.Text)
+                End If
+            End If
+            Me.lblDisplay.Focus()
+        Catch ex As Exception
+            DisplayError(ex.Message.ToString)
+        End Try
     End Sub
 
     ''' <summary>

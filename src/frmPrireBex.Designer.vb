@@ -63,6 +63,7 @@ Partial Class frmPrireBex
     Friend WithEvents btnyd As System.Windows.Forms.Button
     Friend WithEvents btnm As System.Windows.Forms.Button
     Friend WithEvents btncm As System.Windows.Forms.Button
+
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.pnlTitle = New System.Windows.Forms.Panel

@@ -166,6 +166,7 @@ Partial Class frmPrireBex
         'lblMemory
         '
         Me.lblMemory.BackColor = System.Drawing.Color.White
+        Me.lblMemory.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblMemory.Location = New System.Drawing.Point(lblMemoryX, lblMemoryY)
         Me.lblMemory.Name = "lblMemory"
         Me.lblMemory.Size = New System.Drawing.Size(lblMemoryWidth, lblMemoryHeight)

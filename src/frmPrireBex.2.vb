@@ -7,6 +7,10 @@ Partial Public Class frmPrireBex
 
             lblDisplay.Text = "0"
 
+            ' Numbers are typed with "." and read back with Val, which takes only ".", so they are
+            ' also written with "." whatever the user's culture.
+            System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
+
             ' READ THE SAVED LANGUAGE (ENGLISH WITHOUT A SETTINGS FILE)
             GetLanguageSettings()
         Catch ex As Exception

@@ -39,8 +39,11 @@ Partial Public Class frmPrireBex
                     'Ensure first that digit grouping is not selected
                     If mnuDigitGrouping.Checked Then
                         mnuDigitGrouping.Checked = False
-                        lblDisplay.Text = mycalc.evaluate(Trim(sFormula))
-                        mnuDigitGrouping.Checked = True
+                        Try
+                            lblDisplay.Text = mycalc.evaluate(Trim(sFormula))
+                        Finally
+                            mnuDigitGrouping.Checked = True
+                        End Try
                         If InStr(lblDisplay.Text, "e", CompareMethod.Text) = 0 Then
                             mnuDigitGrouping_Click(sender, e)
                         End If
@@ -75,7 +78,11 @@ Partial Public Class frmPrireBex
             ' Each operand is written in its own brackets, e.g. 5 then - gives "(5) -".
             If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
 
-                If bCloseBracket Then
+                If Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2")) Then
+                    ' A function key (root, 1/x, x squared, %) has already written the shown value
+                    ' into the formula, so only a pending bracket and the operator follow.
+                    sFormula = sFormula & If(bCloseBracket, ")", "") & " -"
+                ElseIf bCloseBracket Then
                     sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ")) -"
                 Else
                     sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ") -"
@@ -99,7 +106,9 @@ Partial Public Class frmPrireBex
         Try
 
             If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
-                If bCloseBracket Then
+                If Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2")) Then
+                    sFormula = sFormula & If(bCloseBracket, ")", "") & " *"
+                ElseIf bCloseBracket Then
                     ' As with subtraction, a pending bracket is closed around the display value
                     ' before the operator.
                     sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ")) *"
@@ -125,7 +134,9 @@ Partial Public Class frmPrireBex
         Try
 
             If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
-                If bCloseBracket Then
+                If Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2")) Then
+                    sFormula = sFormula & If(bCloseBracket, ")", "") & " /"
+                ElseIf bCloseBracket Then
                     sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ")) /"
 
                 Else
@@ -389,7 +400,9 @@ Partial Public Class frmPrireBex
         Try
 
             If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
-                If bCloseBracket Then
+                If Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2")) Then
+                    sFormula = sFormula & If(bCloseBracket, " )", "") & " * 10^"
+                ElseIf bCloseBracket Then
                     ' The formula is left ending in "10^", so the next operand written becomes the
                     ' exponent.
                     sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ") ) * 10^"
@@ -551,7 +564,9 @@ Partial Public Class frmPrireBex
 
             If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
 
-                If bCloseBracket Then
+                If Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2")) Then
+                    sFormula = sFormula & If(bCloseBracket, ")", "") & " +"
+                ElseIf bCloseBracket Then
                     sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ")) +"
                 Else
                     sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ") +"

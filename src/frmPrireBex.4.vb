@@ -73,8 +73,8 @@ Partial Public Class frmPrireBex
             Dim nRemainValue As String
             Dim nDecimalPlace As Integer
             nLeftValue = nValue
-            ' CStr uses the current culture, so with a comma decimal separator no "." is found and
-            ' the value is returned unchanged.
+            ' CStr uses the current culture, which the form's Load sets to the invariant one, so
+            ' the separator looked for is ".".
             nDecimalPlace = InStr(CStr(nLeftValue), ".", CompareMethod.Text)
             If nDecimalPlace > 0 Then
                 ' Skips a value ending in the separator, which has no fraction to inspect.

@@ -190,8 +190,8 @@ Partial Public Class frmPrireBex
     ''' <summary>
     ''' Formats a display string with a space every three digits, keeping as many decimals as were
     ''' typed, e.g. "1234567.25" becomes "1 234 567.25" and "1234567" becomes "1 234 567". Strings
-    ''' in E+ notation or longer than 15 characters come back unchanged, and any failure returns
-    ''' "0".
+    ''' in E notation (E+ or E-) or longer than 15 characters come back unchanged, and any failure
+    ''' returns "0".
     ''' </summary>
     Private Function AddigitGrouping(ByVal sValue As String) As String
         Try
@@ -208,7 +208,7 @@ Partial Public Class frmPrireBex
             Dim dValue As Double = Val(sValue)
             ' Exponent strings are not regrouped, because the "n" format would expand them into
             ' long plain digits.
-            If InStr(sValue, "E+", CompareMethod.Text) = 0 Then
+            If InStr(sValue, "E", CompareMethod.Text) = 0 Then
                 ' Past 15 characters a Double no longer holds every digit, so reformatting through
                 ' dValue could change the digits shown.
                 If RemoveDigitGrouping(sValue).Length > 15 Then

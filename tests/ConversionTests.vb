@@ -24,6 +24,17 @@ Public Class ConversionTests
         Assert.False(Form.btngr.Enabled)
         Press("lb")
         Assert.Equal("2.20462262184878", Display)
+        ' A shown fraction is read back whole where the user's culture writes a decimal comma.
+        Dim userCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            Form.Dispose()
+            Form = ShowForm()
+            Press("lb 1 kg oz")
+            Assert.Equal("16", Display)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = userCulture
+        End Try
     End Sub
 
     <Fact>

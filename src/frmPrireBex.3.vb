@@ -69,6 +69,13 @@ Partial Public Class frmPrireBex
         End Try
 
     End Sub
+    ''' <summary>
+    ''' True when root, 1/x, x squared or % has already written the shown value into the formula
+    ''' (it then ends in ")" or "^2"), so an operator adds only a pending bracket and itself.
+    ''' </summary>
+    Private Function ShownValueIsInFormula() As Boolean
+        Return Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2"))
+    End Function
     Private Sub btn_Operator_Subt_Click(ByVal sender As System.Object, _
             ByVal e As System.EventArgs) Handles btn_Operator_Subt.Click
 
@@ -78,9 +85,7 @@ Partial Public Class frmPrireBex
             ' Each operand is written in its own brackets, e.g. 5 then - gives "(5) -".
             If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
 
-                If Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2")) Then
-                    ' A function key (root, 1/x, x squared, %) has already written the shown value
-                    ' into the formula, so only a pending bracket and the operator follow.
+                If ShownValueIsInFormula() Then
                     sFormula = sFormula & If(bCloseBracket, ")", "") & " -"
                 ElseIf bCloseBracket Then
                     sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ")) -"
@@ -106,7 +111,7 @@ Partial Public Class frmPrireBex
         Try
 
             If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
-                If Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2")) Then
+                If ShownValueIsInFormula() Then
                     sFormula = sFormula & If(bCloseBracket, ")", "") & " *"
                 ElseIf bCloseBracket Then
                     ' As with subtraction, a pending bracket is closed around the display value
@@ -134,7 +139,7 @@ Partial Public Class frmPrireBex
         Try
 
             If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
-                If Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2")) Then
+                If ShownValueIsInFormula() Then
                     sFormula = sFormula & If(bCloseBracket, ")", "") & " /"
                 ElseIf bCloseBracket Then
                     sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ")) /"
@@ -400,7 +405,7 @@ Partial Public Class frmPrireBex
         Try
 
             If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
-                If Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2")) Then
+                If ShownValueIsInFormula() Then
                     sFormula = sFormula & If(bCloseBracket, " )", "") & " * 10^"
                 ElseIf bCloseBracket Then
                     ' The formula is left ending in "10^", so the next operand written becomes the
@@ -564,7 +569,7 @@ Partial Public Class frmPrireBex
 
             If lblDisplay.Text.Length <> 0 And lblDisplay.Text <> "0" And lblDisplay.ForeColor <> Color.Red Then
 
-                If Status AndAlso (sFormula.EndsWith(")") Or sFormula.EndsWith("^2")) Then
+                If ShownValueIsInFormula() Then
                     sFormula = sFormula & If(bCloseBracket, ")", "") & " +"
                 ElseIf bCloseBracket Then
                     sFormula = sFormula & "(" & Val(Trim(lblDisplay.Text)) & ")) +"

@@ -16,39 +16,39 @@ Partial Public Class frmPrireBex
             If sTo = "inch" Then
                 '***Changes values to inches
                 If sFrom = "cm" Then
-                    nresult = CDec(nValue * 0.393700787401575D)
+                    nresult = nValue * cm_To_Inch
                 ElseIf sFrom = "m" Then
-                    nresult = CDec(nValue * 39.3700787401575D)
+                    nresult = nValue * m_To_Inch
                 ElseIf sFrom = "yd" Then
-                    nresult = CDec(nValue * 36)
+                    nresult = nValue * yard_To_Inch
                 End If
             ElseIf sTo = "cm" Then
                 '***Changes values to Centimeters
                 If sFrom = "inch" Then
-                    nresult = CDec(nValue * 2.54D)
+                    nresult = nValue * Inch_To_cm
                 ElseIf sFrom = "m" Then
-                    nresult = CDec(nValue * 100)
+                    nresult = nValue * m_To_cm
                 ElseIf sFrom = "yd" Then
-                    nresult = CDec(nValue * 91.44D)
+                    nresult = nValue * yard_To_cm
                 End If
             ElseIf sTo = "m" Then
                 '***Changes values to Meters
                 If sFrom = "inch" Then
-                    nresult = CDec(nValue * 0.0254D)
+                    nresult = nValue * Inch_To_m
                 ElseIf sFrom = "cm" Then
-                    nresult = CDec(nValue * 0.01D)
+                    nresult = nValue * cm_To_m
                 ElseIf sFrom = "yd" Then
-                    nresult = CDec(nValue * 0.9144D)
+                    nresult = nValue * yard_To_m
                 End If
             ElseIf sTo = "yd" Then
                 '***Changes values to Yards
                 If sFrom = "inch" Then
-                    nresult = CDec(nValue * 0.0277777777777778D)
+                    nresult = nValue * Inch_To_yard
 
                 ElseIf sFrom = "cm" Then
-                    nresult = CDec(nValue * 0.0109361329833771D)
+                    nresult = nValue * cm_To_yard
                 ElseIf sFrom = "m" Then
-                    nresult = CDec(nValue * 1.09361329833771D)
+                    nresult = nValue * m_To_yard
                 End If
             End If
             ' A Decimal product keeps trailing zeros (100 * 2.54D is 254.00), so when rounding
@@ -345,35 +345,35 @@ Partial Public Class frmPrireBex
             ' per oz. The reciprocals are rounded to 15 significant digits.
             If sTo = "oz" Then '***Changes values to ounce
                 If sFrom = "gr" Then
-                    nresult = CDec(nValue * 0.0352739619495804D)
+                    nresult = nValue * gm_To_oz
                 ElseIf sFrom = "lb" Then
-                    nresult = CDec(nValue * 16)
+                    nresult = nValue * lb_To_oz
                 ElseIf sFrom = "kg" Then
-                    nresult = CDec(nValue * 35.2739619495804D)
+                    nresult = nValue * Kg_To_oz
                 End If
             ElseIf sTo = "gr" Then '***Changes values to gram
                 If sFrom = "oz" Then
-                    nresult = CDec(nValue * 28.349523125D)
+                    nresult = nValue * oz_To_gm
                 ElseIf sFrom = "lb" Then
-                    nresult = CDec(nValue * 453.59237D)
+                    nresult = nValue * lb_To_gm
                 ElseIf sFrom = "kg" Then
-                    nresult = CDec(nValue * 1000)
+                    nresult = nValue * Kg_To_gm
                 End If
             ElseIf sTo = "lb" Then         '***Changes values to pounds
                 If sFrom = "oz" Then
-                    nresult = CDec(nValue * 0.0625D)
+                    nresult = nValue * oz_To_lb
                 ElseIf sFrom = "gr" Then
-                    nresult = CDec(nValue * 0.00220462262184878D)
+                    nresult = nValue * gm_To_lb
                 ElseIf sFrom = "kg" Then
-                    nresult = CDec(nValue * 2.20462262184878D)
+                    nresult = nValue * Kg_To_lb
                 End If
             ElseIf sTo = "kg" Then         '***Changes values to kg
                 If sFrom = "oz" Then
-                    nresult = CDec(nValue * 0.028349523125D)
+                    nresult = nValue * oz_To_kg
                 ElseIf sFrom = "gr" Then
-                    nresult = CDec(nValue * 0.001D)
+                    nresult = nValue * gm_To_kg
                 ElseIf sFrom = "lb" Then
-                    nresult = CDec(nValue * 0.45359237D)
+                    nresult = nValue * lb_To_Kg
                 End If
             End If
             If CDbl(RoundupOutput(nresult)) = CDbl(nresult) Then
@@ -493,11 +493,11 @@ Partial Public Class frmPrireBex
             Dim nresult As Decimal
             If sTo = "bar" Then         '***Changes values to bar
                 If sFrom = "Pa" Then
-                    nresult = CDec(nValue * 0.00001D)
+                    nresult = nValue * Pa_To_bar
                 End If
             ElseIf sTo = "Pa" Then         '***Changes values to Pa
                 If sFrom = "bar" Then
-                    nresult = CDec(nValue * 100000)
+                    nresult = nValue * bar_To_Pa
                 End If
             End If
             If CDbl(RoundupOutput(nresult)) = CDbl(nresult) Then

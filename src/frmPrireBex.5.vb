@@ -55,14 +55,14 @@ Partial Public Class frmPrireBex
                     ' 0.555555555555556 is 1/1.8 cut to 15 places, so the result can be slightly
                     ' off. Example: 212 gives 180 × 0.555555555555556 = 100.00000000000008, and
                     ' the rounded text is shown instead.
-                    nResult = (nValue - 32D) * 0.555555555555556D
+                    nResult = (nValue - 32D) * DegF_To_DegC
                 End If
             ElseIf sTo = "DegF" Then
                 'conversions from Celsius
                 'deg F = (deg C * 1.8) + 32
                 If sFrom = "DegC" Then
                     ' Example: 100 gives 100 × 1.8 + 32 = 212.0 exactly, which is shown as 212.
-                    nResult = (nValue * 1.8D) + 32D
+                    nResult = (nValue * Degc_To_DegF) + 32D
                 End If
             End If
             ' The same display rule as in ConvertTenacityStrength applies: raw Double text when
@@ -341,40 +341,40 @@ Partial Public Class frmPrireBex
                     ' Each factor here is the reciprocal of the factor for the reverse pair. For
                     ' example, 9.011930254 × 0.110964019007598 ≈ 1 and 1.019679821 × 0.9807 ≈ 1,
                     ' so changing one factor means changing its partner as well.
-                    nResult = nValue * 9.011930254D
+                    nResult = nValue * gfden_To_gftex
                 ElseIf sFrom = "cN/tex" Then
                     ' Example: 10 cN/tex gives 10.19679821 gf/tex.
-                    nResult = nValue * 1.019679821D
+                    nResult = nValue * cntex_To_gftex
                 ElseIf sFrom = "RKM" Then
                     ' RKM and gf/tex are treated as equal, so RKM conversions use the same factors
                     ' as gf/tex.
-                    nResult = nValue * 1D
+                    nResult = nValue * RKM_To_gftex
                 End If
             ElseIf sTo = "gf/den" Then
                 If sFrom = "gf/tex" Then
-                    nResult = nValue * 0.110964019007598D
+                    nResult = nValue * gftex_To_gfden
                 ElseIf sFrom = "cN/tex" Then
-                    nResult = nValue * 0.113147770990192D
+                    nResult = nValue * cntex_To_gfden
                 ElseIf sFrom = "RKM" Then
-                    nResult = nValue * 0.110964019007598D
+                    nResult = nValue * RKM_To_gfden
                 End If
             ElseIf sTo = "cN/tex" Then
                 If sFrom = "gf/tex" Then
-                    nResult = nValue * 0.980699999554076D
+                    nResult = nValue * gftex_To_cntex
                 ElseIf sFrom = "gf/den" Then
                     ' 8.838 ≈ 9.011930254 × 0.9807, so going from gf/den through gf/tex to cN/tex
                     ' gives about the same result as this direct factor.
-                    nResult = nValue * 8.8379999999D
+                    nResult = nValue * gfden_To_cntex
                 ElseIf sFrom = "RKM" Then
-                    nResult = nValue * 0.980699999554076D
+                    nResult = nValue * RKM_To_cntex
                 End If
             ElseIf sTo = "RKM" Then
                 If sFrom = "gf/tex" Then
-                    nResult = nValue * 1D
+                    nResult = nValue * gftex_To_RKM
                 ElseIf sFrom = "gf/den" Then
-                    nResult = nValue * 9.011930254D
+                    nResult = nValue * gfden_To_RKM
                 ElseIf sFrom = "cN/tex" Then
-                    nResult = nValue * 1.019679821D
+                    nResult = nValue * cntex_To_RKM
                 End If
             End If
 
@@ -525,12 +525,12 @@ Partial Public Class frmPrireBex
                 If sFrom = "tpm" Then
                     ' One inch is 0.0254 m, so turns per metre times 0.0254 gives turns per inch.
                     ' Example: 1000 tpm gives 25.4 tpi.
-                    nResult = nValue * 0.0254D
+                    nResult = nValue * tpm_To_tpi
                 End If
             ElseIf sTo = "tpm" Then
                 If sFrom = "tpi" Then
                     ' 39.3700787401575 is 1 / 0.0254. Example: 10 tpi gives 393.700787401575 tpm.
-                    nResult = nValue * 39.3700787401575D
+                    nResult = nValue * tpi_To_tpm
                 End If
             End If
             If Convert.ToDouble(RoundupOutput(nResult)) = Convert.ToDouble(nResult) Then
@@ -676,12 +676,12 @@ Partial Public Class frmPrireBex
                 If sFrom = "alpham" Then
                     ' 0.0330578512396694 is 1 / 30.25, the reciprocal of the factor below. Keep
                     ' the two factors in step.
-                    nResult = nValue * 0.0330578512396694D
+                    nResult = nValue * alpham_To_alphae
                 End If
             ElseIf sTo = "alpham" Then
                 If sFrom = "alphae" Then
                     ' Example: 4 gives 4 × 30.25 = 121.00, which is shown as 121.
-                    nResult = nValue * 30.25D
+                    nResult = nValue * alphae_To_alpham
                 End If
             End If
             If Convert.ToDouble(RoundupOutput(nResult)) = Convert.ToDouble(nResult) Then

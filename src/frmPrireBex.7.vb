@@ -195,8 +195,6 @@ Partial Public Class frmPrireBex
                     sTemp = CInt(RoundOff)
                     If CDbl(RoundOff - sTemp) >= 0.5 Then
                         sTemp = sTemp + 1 'round off to nearest 1
-                    Else
-                        sTemp = sTemp
                     End If
                     lblDisplay.Text = CStr(sTemp)
 
@@ -246,7 +244,7 @@ Partial Public Class frmPrireBex
             Dim lblFont As New Font(lblDisplay.Font.FontFamily, 8.25F, FontStyle.Bold Or FontStyle.Italic)
             lblDisplay.Font = lblFont
             lblDisplay.ForeColor = System.Drawing.Color.Red
-            lblDisplay.Text = ("" & Trim(sError))
+            lblDisplay.Text = Trim(sError)
         Catch ex As Exception
         End Try
     End Sub

@@ -16,7 +16,7 @@ Partial Public Class frmPrireBex
             nFormYScaleFactor = 1
             Me.WindowState = FormWindowState.Normal
             DynamicallyResizeRelocateAllContents()
-            Me.Size = New Size(353, 530)
+            Me.Size = New Size(OrgFormWidth, OrgFormHeight)
         Catch ex As Exception
             DisplayError(ex.Message.ToString)
         End Try
@@ -31,7 +31,7 @@ Partial Public Class frmPrireBex
         Try
             ' The state is compared by its enum name, so any other state restores the maximize
             ' box.
-            If CType(Me.WindowState, FormWindowState).ToString = "Maximized" Then
+            If Me.WindowState.ToString = "Maximized" Then
                 Me.MaximizeBox = False
                 If Me.Width >= OrgFormWidth And Me.Height >= OrgFormHeight Then
                     ' For a 1059 x 1060 form, this gives X = 3 and Y = 2.
@@ -48,12 +48,12 @@ Partial Public Class frmPrireBex
                 If nFormXScaleFactor <> 1 Then
                     Me.Width = CInt(btnNel.Location.X + btnNel.Size.Width + (12 * nFormXScaleFactor))
                 Else
-                    Me.Width = 353
+                    Me.Width = CInt(OrgFormWidth)
                 End If
                 If nFormYScaleFactor <> 1 Then
                     Me.Height = CInt(btnAC.Location.Y + (63 * nFormYScaleFactor))
                 Else
-                    Me.Height = 530
+                    Me.Height = CInt(OrgFormHeight)
                 End If
             Else
                 Me.MaximizeBox = True
@@ -228,8 +228,7 @@ Partial Public Class frmPrireBex
 
     Private Function RemoveDigitGrouping(ByVal sValue As String) As String
         Try
-            sValue = sValue.Replace(" ", "")
-            Return sValue
+            Return sValue.Replace(" ", "")
         Catch ex As Exception
             DisplayError(ex.Message.ToString)
             Return "0"
@@ -342,9 +341,7 @@ Partial Public Class frmPrireBex
     ''' </summary>
     Private Function ReplaceEwithPower(ByVal sInput As String) As String
         Try
-            Dim sResult As String = sInput
-            sResult = sResult.Replace("E+", " * 10^ ")
-            Return sResult
+            Return sInput.Replace("E+", " * 10^ ")
         Catch ex As Exception
             DisplayError(ex.Message.ToString)
             Return ""

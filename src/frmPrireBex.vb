@@ -106,7 +106,7 @@ Partial Public Class frmPrireBex
     Const lblMemoryHeight As Double = 13
 
     'RoundOff Buttons'
-    Dim RoundOffColor As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(CInt(238), Byte), CType(CInt(243), Byte), CType(CInt(232), Byte))
+    Dim RoundOffColor As System.Drawing.Color = System.Drawing.Color.FromArgb(238, 243, 232)
     Const btnRoundOffX As Double = 4
     Const btnRoundOffY As Double = 110
     Const btnRoundOffWidth As Double = 168
@@ -125,7 +125,7 @@ Partial Public Class frmPrireBex
     'Length Convertion Buttons'
     Const btnConvertWidth As Double = 83
     Const btnConvertHeight As Double = 25
-    Dim LengthColor As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(CInt(227), Byte), CType(CInt(236), Byte), CType(CInt(174), Byte))
+    Dim LengthColor As System.Drawing.Color = System.Drawing.Color.FromArgb(227, 236, 174)
     ''' <summary>
     ''' The length group occupies the left two columns of rows 140 and 167. The count group fills
     ''' the right two columns of the same rows.
@@ -140,7 +140,7 @@ Partial Public Class frmPrireBex
     Const btnydY As Double = 167
 
     ' Weight Convertion Buttons'
-    Dim WeightColor As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(CInt(131), Byte), CType(CInt(166), Byte), CType(CInt(178), Byte))
+    Dim WeightColor As System.Drawing.Color = System.Drawing.Color.FromArgb(131, 166, 178)
     Const btnozX As Double = 4
     Const btnozY As Double = 194
     Const btngrX As Double = 89
@@ -151,21 +151,21 @@ Partial Public Class frmPrireBex
     Const btnkgY As Double = 221
 
     'Pressure Convertion Buttons'
-    Dim PressureColor As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(CInt(172), Byte), CType(CInt(169), Byte), CType(CInt(123), Byte))
+    Dim PressureColor As System.Drawing.Color = System.Drawing.Color.FromArgb(172, 169, 123)
     Const btnbarX As Double = 4
     Const btnbarY As Double = 248
     Const btnpaX As Double = 89
     Const btnpaY As Double = 248
 
     'Temperature Convertion Buttons'
-    Dim TemperatureColor As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(CInt(203), Byte), CType(CInt(221), Byte), CType(CInt(92), Byte))
+    Dim TemperatureColor As System.Drawing.Color = System.Drawing.Color.FromArgb(203, 221, 92)
     Const btndegcX As Double = 4
     Const btndegcY As Double = 275
     Const btndegfX As Double = 89
     Const btndegfY As Double = 275
 
     'Tenacity Convertion Buttons'
-    Dim TenacityColor As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(CInt(196), Byte), CType(CInt(198), Byte), CType(CInt(200), Byte))
+    Dim TenacityColor As System.Drawing.Color = System.Drawing.Color.FromArgb(196, 198, 200)
     ''' <summary>
     ''' Tenacity is the only conversion row that uses all four columns.
     ''' </summary>
@@ -179,7 +179,7 @@ Partial Public Class frmPrireBex
     Const btnRKMY As Double = 302
 
     'twist, alpha e, alpha m Buttons'
-    Dim AlphaColor As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(CInt(105), Byte), CType(CInt(187), Byte), CType(CInt(255), Byte))
+    Dim AlphaColor As System.Drawing.Color = System.Drawing.Color.FromArgb(105, 187, 255)
 
     ''' <summary>
     ''' Twist multiplier shares row 275 with temperature and takes its right two columns. Twist does
@@ -189,14 +189,14 @@ Partial Public Class frmPrireBex
     Const btnalphaeY As Double = 275
     Const btnalphamX As Double = 259
     Const btnalphamY As Double = 275
-    Dim TwistColor As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(CInt(243), Byte), CType(CInt(192), Byte), CType(CInt(154), Byte))
+    Dim TwistColor As System.Drawing.Color = System.Drawing.Color.FromArgb(243, 192, 154)
     Const btntpiX As Double = 174
     Const btntpiY As Double = 248
     Const btntpmX As Double = 259
     Const btntpmY As Double = 248
 
     'Count Convertion Buttons'
-    Dim CountColor As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(CInt(172), Byte), CType(CInt(219), Byte), CType(CInt(246), Byte))
+    Dim CountColor As System.Drawing.Color = System.Drawing.Color.FromArgb(172, 219, 246)
     Const btnNmX As Double = 174
     Const btnNmY As Double = 140
     Const btnNelX As Double = 259
@@ -215,7 +215,7 @@ Partial Public Class frmPrireBex
     Const btnNeKY As Double = 221
 
     'Standard Calculator Buttons'
-    Dim StdCalciColor As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(CInt(238), Byte), CType(CInt(243), Byte), CType(CInt(232), Byte))
+    Dim StdCalciColor As System.Drawing.Color = System.Drawing.Color.FromArgb(238, 243, 232)
     ''' <summary>
     ''' Standard keys use a 68-pixel pitch (66 wide plus 2). The last column ends at 276 + 66 = 342,
     ''' inside the 353-pixel reference width.

@@ -181,7 +181,7 @@ Partial Public Class frmPrireBex
     End Sub
 
     Private Sub btnRoundOff_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRoundOff.Click
-        Dim sTemp As Integer
+        Dim nRounded As Integer
         Try
             'If length < 1 then exit
             If Not (lblDisplay.Text = "0") And Not (lblDisplay.Text.Length = 0) And Not (lblDisplay.ForeColor = Color.Red) And [Operator] = "" Then
@@ -192,11 +192,11 @@ Partial Public Class frmPrireBex
                     ' CInt rounds half to even, so 2.5 gives 2. The difference test below then
                     ' lifts it to 3, and 3.5 already gives 4 with a difference of -0.5. Values
                     ' past the Integer range overflow into the catch.
-                    sTemp = CInt(RoundOff)
-                    If CDbl(RoundOff - sTemp) >= 0.5 Then
-                        sTemp = sTemp + 1 'round off to nearest 1
+                    nRounded = CInt(RoundOff)
+                    If CDbl(RoundOff - nRounded) >= 0.5 Then
+                        nRounded = nRounded + 1 'round off to nearest 1
                     End If
-                    lblDisplay.Text = CStr(sTemp)
+                    lblDisplay.Text = CStr(nRounded)
 
                 Else
                     'Recall stored value

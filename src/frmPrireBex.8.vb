@@ -85,8 +85,8 @@ Partial Public Class frmPrireBex
             With pnlTitle
                 ' Point and Size take integers, so each Single product is converted by rounding.
                 ' For example, 89 * 1.25 = 111.25 gives 111.
-                .Location = New System.Drawing.Point(Pnl2X * nFormXScaleFactor, Pnl2Y * nFormYScaleFactor)
-                .Size = New System.Drawing.Size(Pnl2Width * nFormXScaleFactor, Pnl2Height * nFormYScaleFactor)
+                .Location = New System.Drawing.Point(pnlTitleX * nFormXScaleFactor, pnlTitleY * nFormYScaleFactor)
+                .Size = New System.Drawing.Size(pnlTitleWidth * nFormXScaleFactor, pnlTitleHeight * nFormYScaleFactor)
             End With
             With pcImage
                 ' This keeps the image 15 scaled units in from the panel's right edge, 14 units

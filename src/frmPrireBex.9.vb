@@ -450,33 +450,33 @@ Partial Public Class frmPrireBex
         End Try
     End Function
 
-    Public Function INIRead1(ByVal INIPath As String, ByVal SectionName As String, ByVal KeyName As String) As String
+    Public Function INIRead(ByVal INIPath As String, ByVal SectionName As String, ByVal KeyName As String) As String
         Try
-            INIRead1 = INIRead(INIPath, SectionName, KeyName, "")
+            INIRead = INIRead(INIPath, SectionName, KeyName, "")
         Catch ex As Exception
             DisplayError(ex.Message.ToString)
-            INIRead1 = ""
+            INIRead = ""
         End Try
     End Function
 
-    Public Function INIRead2(ByVal INIPath As String, ByVal SectionName As String) As String
+    Public Function INIRead(ByVal INIPath As String, ByVal SectionName As String) As String
         Try
             ' A null key name makes the API return every key in the section, separated by null
             ' characters.
-            INIRead2 = INIRead(INIPath, SectionName, vbNullString, "")
+            INIRead = INIRead(INIPath, SectionName, vbNullString, "")
         Catch ex As Exception
             DisplayError(ex.Message.ToString)
-            INIRead2 = ""
+            INIRead = ""
         End Try
     End Function
 
-    Public Function INIRead3(ByVal INIPath As String) As String
+    Public Function INIRead(ByVal INIPath As String) As String
         Try
             ' A null section name returns every section name instead.
-            INIRead3 = INIRead(INIPath, vbNullString, vbNullString, "")
+            INIRead = INIRead(INIPath, vbNullString, vbNullString, "")
         Catch ex As Exception
             DisplayError(ex.Message.ToString)
-            INIRead3 = ""
+            INIRead = ""
         End Try
     End Function
 
@@ -513,7 +513,7 @@ Partial Public Class frmPrireBex
             Else
                 ' The section is spelled "LAngSet" here and "LangSet" when written. INI section
                 ' names are matched without regard to case, so both refer to the same section.
-                sLanguage = INIRead1(FilePtr, "LAngSet", "Language")
+                sLanguage = INIRead(FilePtr, "LAngSet", "Language")
                 mnuLanguage.Text = sLanguage
             End If
         Catch ex As Exception

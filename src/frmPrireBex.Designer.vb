@@ -150,9 +150,9 @@ Partial Class frmPrireBex
         Me.pnlTitle.Controls.Add(Me.pcImage)
         Me.pnlTitle.Controls.Add(Me.lblMemory)
         Me.pnlTitle.Controls.Add(Me.lblDisplay)
-        Me.pnlTitle.Location = New System.Drawing.Point(Pnl2X, Pnl2Y)
+        Me.pnlTitle.Location = New System.Drawing.Point(pnlTitleX, pnlTitleY)
         Me.pnlTitle.Name = "pnlTitle"
-        Me.pnlTitle.Size = New System.Drawing.Size(Pnl2Width, Pnl2Height)
+        Me.pnlTitle.Size = New System.Drawing.Size(pnlTitleWidth, pnlTitleHeight)
         Me.pnlTitle.TabIndex = 0
         '
         'pcImage

@@ -81,11 +81,11 @@ Partial Public Class frmPrireBex
 
     'Form'
 
-    'Panel2'
-    Const Pnl2X As Double = 0
-    Const Pnl2Y As Double = 6
-    Const Pnl2Width As Double = 354
-    Const Pnl2Height As Double = 102
+    'Panel'
+    Const pnlTitleX As Double = 0
+    Const pnlTitleY As Double = 6
+    Const pnlTitleWidth As Double = 354
+    Const pnlTitleHeight As Double = 102
 
     'PictureBox'
     Const pcImageX As Double = 245

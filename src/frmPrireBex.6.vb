@@ -27,25 +27,25 @@ Partial Public Class frmPrireBex
                 End If
             End If
 
-            Dim sMakeButtonLightSkyBlue As String = ""
+            Dim sOtherUnitName As String = ""
             ' The previous unit is taken to be the count button that is disabled, and the clicked
             ' button is left out of this chain. Only the first disabled match in this fixed order
             ' is used. If two were disabled, the later one would stay disabled and its value would
             ' not be converted. An empty result means no unit was selected before, so nothing is
             ' converted.
-            If btnNeC.Enabled = False Then sMakeButtonLightSkyBlue = "NeC" Else If btnNel.Enabled = False Then sMakeButtonLightSkyBlue = "Nel" Else If btnNeK.Enabled = False Then sMakeButtonLightSkyBlue = "NeK" Else If btnNeW.Enabled = False Then sMakeButtonLightSkyBlue = "NeW" Else If btnden.Enabled = False Then sMakeButtonLightSkyBlue = "den" Else If btntex.Enabled = False Then sMakeButtonLightSkyBlue = "tex" Else If btndtex.Enabled = False Then sMakeButtonLightSkyBlue = "dtex" Else sMakeButtonLightSkyBlue = ""
+            If btnNeC.Enabled = False Then sOtherUnitName = "NeC" Else If btnNel.Enabled = False Then sOtherUnitName = "Nel" Else If btnNeK.Enabled = False Then sOtherUnitName = "NeK" Else If btnNeW.Enabled = False Then sOtherUnitName = "NeW" Else If btnden.Enabled = False Then sOtherUnitName = "den" Else If btntex.Enabled = False Then sOtherUnitName = "tex" Else If btndtex.Enabled = False Then sOtherUnitName = "dtex" Else sOtherUnitName = ""
 
-            If sMakeButtonLightSkyBlue <> "" Then
+            If sOtherUnitName <> "" Then
                 ' Converts the shown value from the previous unit (second argument) to the clicked
                 ' unit (third argument). It is skipped when the display is "0", empty or red, so a
                 ' zero or an error text is never converted. Val reads only the leading number,
                 ' always with "." as the decimal point, and gives 0 for plain text: "12.5 x"
-                ' becomes 12.5. A value outside the Decimal range makes CDec throw, and the catch
-                ' below reports it.
-                If btnNm.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(CDec(Val(Trim(Me.lblDisplay.Text))), sMakeButtonLightSkyBlue, "Nm")
+                ' becomes 12.5. A value outside the Decimal range throws when it is passed as a
+                ' Decimal, and the catch below reports it.
+                If btnNm.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(Val(Trim(Me.lblDisplay.Text)), sOtherUnitName, "Nm")
                 ' This runs after the conversion, so the previous button is still disabled while
                 ' its name is in use. Only then is it re-enabled with CountColor.
-                MakeButtonLightSkyBlue(sMakeButtonLightSkyBlue)
+                MakeButtonLightSkyBlue(sOtherUnitName)
             End If
 
             MakeButtonWhite(btnNm)
@@ -81,14 +81,14 @@ Partial Public Class frmPrireBex
                 End If
             End If
 
-            Dim sMakeButtonLightSkyBlue As String = ""
+            Dim sOtherUnitName As String = ""
             ' btnNeC is left out because it is the button being selected, so it cannot count as
             ' the previous unit.
-            If btnNm.Enabled = False Then sMakeButtonLightSkyBlue = "Nm" Else If btnNel.Enabled = False Then sMakeButtonLightSkyBlue = "Nel" Else If btnNeK.Enabled = False Then sMakeButtonLightSkyBlue = "NeK" Else If btnNeW.Enabled = False Then sMakeButtonLightSkyBlue = "NeW" Else If btnden.Enabled = False Then sMakeButtonLightSkyBlue = "den" Else If btntex.Enabled = False Then sMakeButtonLightSkyBlue = "tex" Else If btndtex.Enabled = False Then sMakeButtonLightSkyBlue = "dtex" Else sMakeButtonLightSkyBlue = ""
+            If btnNm.Enabled = False Then sOtherUnitName = "Nm" Else If btnNel.Enabled = False Then sOtherUnitName = "Nel" Else If btnNeK.Enabled = False Then sOtherUnitName = "NeK" Else If btnNeW.Enabled = False Then sOtherUnitName = "NeW" Else If btnden.Enabled = False Then sOtherUnitName = "den" Else If btntex.Enabled = False Then sOtherUnitName = "tex" Else If btndtex.Enabled = False Then sOtherUnitName = "dtex" Else sOtherUnitName = ""
 
-            If sMakeButtonLightSkyBlue <> "" Then
-                If btnNeC.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(CDec(Val(Trim(Me.lblDisplay.Text))), sMakeButtonLightSkyBlue, "NeC")
-                MakeButtonLightSkyBlue(sMakeButtonLightSkyBlue)
+            If sOtherUnitName <> "" Then
+                If btnNeC.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(Val(Trim(Me.lblDisplay.Text)), sOtherUnitName, "NeC")
+                MakeButtonLightSkyBlue(sOtherUnitName)
             End If
 
             MakeButtonWhite(btnNeC)
@@ -122,13 +122,13 @@ Partial Public Class frmPrireBex
                 End If
             End If
 
-            Dim sMakeButtonLightSkyBlue As String = ""
+            Dim sOtherUnitName As String = ""
             ' btnNel is left out because it is the button being selected.
-            If btnNm.Enabled = False Then sMakeButtonLightSkyBlue = "Nm" Else If btnNeC.Enabled = False Then sMakeButtonLightSkyBlue = "NeC" Else If btnNeK.Enabled = False Then sMakeButtonLightSkyBlue = "NeK" Else If btnNeW.Enabled = False Then sMakeButtonLightSkyBlue = "NeW" Else If btnden.Enabled = False Then sMakeButtonLightSkyBlue = "den" Else If btntex.Enabled = False Then sMakeButtonLightSkyBlue = "tex" Else If btndtex.Enabled = False Then sMakeButtonLightSkyBlue = "dtex" Else sMakeButtonLightSkyBlue = ""
+            If btnNm.Enabled = False Then sOtherUnitName = "Nm" Else If btnNeC.Enabled = False Then sOtherUnitName = "NeC" Else If btnNeK.Enabled = False Then sOtherUnitName = "NeK" Else If btnNeW.Enabled = False Then sOtherUnitName = "NeW" Else If btnden.Enabled = False Then sOtherUnitName = "den" Else If btntex.Enabled = False Then sOtherUnitName = "tex" Else If btndtex.Enabled = False Then sOtherUnitName = "dtex" Else sOtherUnitName = ""
 
-            If sMakeButtonLightSkyBlue <> "" Then
-                If btnNel.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(CDec(Val(Trim(Me.lblDisplay.Text))), sMakeButtonLightSkyBlue, "Nel")
-                MakeButtonLightSkyBlue(sMakeButtonLightSkyBlue)
+            If sOtherUnitName <> "" Then
+                If btnNel.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(Val(Trim(Me.lblDisplay.Text)), sOtherUnitName, "Nel")
+                MakeButtonLightSkyBlue(sOtherUnitName)
             End If
 
             MakeButtonWhite(btnNel)
@@ -162,13 +162,13 @@ Partial Public Class frmPrireBex
                 End If
             End If
 
-            Dim sMakeButtonLightSkyBlue As String = ""
+            Dim sOtherUnitName As String = ""
             ' btnNeK is left out because it is the button being selected.
-            If btnNm.Enabled = False Then sMakeButtonLightSkyBlue = "Nm" Else If btnNeC.Enabled = False Then sMakeButtonLightSkyBlue = "NeC" Else If btnNel.Enabled = False Then sMakeButtonLightSkyBlue = "Nel" Else If btnNeW.Enabled = False Then sMakeButtonLightSkyBlue = "NeW" Else If btnden.Enabled = False Then sMakeButtonLightSkyBlue = "den" Else If btntex.Enabled = False Then sMakeButtonLightSkyBlue = "tex" Else If btndtex.Enabled = False Then sMakeButtonLightSkyBlue = "dtex" Else sMakeButtonLightSkyBlue = ""
+            If btnNm.Enabled = False Then sOtherUnitName = "Nm" Else If btnNeC.Enabled = False Then sOtherUnitName = "NeC" Else If btnNel.Enabled = False Then sOtherUnitName = "Nel" Else If btnNeW.Enabled = False Then sOtherUnitName = "NeW" Else If btnden.Enabled = False Then sOtherUnitName = "den" Else If btntex.Enabled = False Then sOtherUnitName = "tex" Else If btndtex.Enabled = False Then sOtherUnitName = "dtex" Else sOtherUnitName = ""
 
-            If sMakeButtonLightSkyBlue <> "" Then
-                If btnNeK.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(CDec(Val(Trim(Me.lblDisplay.Text))), sMakeButtonLightSkyBlue, "NeK")
-                MakeButtonLightSkyBlue(sMakeButtonLightSkyBlue)
+            If sOtherUnitName <> "" Then
+                If btnNeK.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(Val(Trim(Me.lblDisplay.Text)), sOtherUnitName, "NeK")
+                MakeButtonLightSkyBlue(sOtherUnitName)
             End If
 
             MakeButtonWhite(btnNeK)
@@ -202,13 +202,13 @@ Partial Public Class frmPrireBex
                 End If
             End If
 
-            Dim sMakeButtonLightSkyBlue As String = ""
+            Dim sOtherUnitName As String = ""
             ' btnNeW is left out because it is the button being selected.
-            If btnNm.Enabled = False Then sMakeButtonLightSkyBlue = "Nm" Else If btnNeC.Enabled = False Then sMakeButtonLightSkyBlue = "NeC" Else If btnNel.Enabled = False Then sMakeButtonLightSkyBlue = "Nel" Else If btnNeK.Enabled = False Then sMakeButtonLightSkyBlue = "NeK" Else If btnden.Enabled = False Then sMakeButtonLightSkyBlue = "den" Else If btntex.Enabled = False Then sMakeButtonLightSkyBlue = "tex" Else If btndtex.Enabled = False Then sMakeButtonLightSkyBlue = "dtex" Else sMakeButtonLightSkyBlue = ""
+            If btnNm.Enabled = False Then sOtherUnitName = "Nm" Else If btnNeC.Enabled = False Then sOtherUnitName = "NeC" Else If btnNel.Enabled = False Then sOtherUnitName = "Nel" Else If btnNeK.Enabled = False Then sOtherUnitName = "NeK" Else If btnden.Enabled = False Then sOtherUnitName = "den" Else If btntex.Enabled = False Then sOtherUnitName = "tex" Else If btndtex.Enabled = False Then sOtherUnitName = "dtex" Else sOtherUnitName = ""
 
-            If sMakeButtonLightSkyBlue <> "" Then
-                If btnNeW.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(CDec(Val(Trim(Me.lblDisplay.Text))), sMakeButtonLightSkyBlue, "NeW")
-                MakeButtonLightSkyBlue(sMakeButtonLightSkyBlue)
+            If sOtherUnitName <> "" Then
+                If btnNeW.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(Val(Trim(Me.lblDisplay.Text)), sOtherUnitName, "NeW")
+                MakeButtonLightSkyBlue(sOtherUnitName)
             End If
 
             MakeButtonWhite(btnNeW)
@@ -242,13 +242,13 @@ Partial Public Class frmPrireBex
                 End If
             End If
 
-            Dim sMakeButtonLightSkyBlue As String = ""
+            Dim sOtherUnitName As String = ""
             ' btnden is left out because it is the button being selected.
-            If btnNm.Enabled = False Then sMakeButtonLightSkyBlue = "Nm" Else If btnNeC.Enabled = False Then sMakeButtonLightSkyBlue = "NeC" Else If btnNel.Enabled = False Then sMakeButtonLightSkyBlue = "Nel" Else If btnNeK.Enabled = False Then sMakeButtonLightSkyBlue = "NeK" Else If btnNeW.Enabled = False Then sMakeButtonLightSkyBlue = "NeW" Else If btntex.Enabled = False Then sMakeButtonLightSkyBlue = "tex" Else If btndtex.Enabled = False Then sMakeButtonLightSkyBlue = "dtex" Else sMakeButtonLightSkyBlue = ""
+            If btnNm.Enabled = False Then sOtherUnitName = "Nm" Else If btnNeC.Enabled = False Then sOtherUnitName = "NeC" Else If btnNel.Enabled = False Then sOtherUnitName = "Nel" Else If btnNeK.Enabled = False Then sOtherUnitName = "NeK" Else If btnNeW.Enabled = False Then sOtherUnitName = "NeW" Else If btntex.Enabled = False Then sOtherUnitName = "tex" Else If btndtex.Enabled = False Then sOtherUnitName = "dtex" Else sOtherUnitName = ""
 
-            If sMakeButtonLightSkyBlue <> "" Then
-                If btnden.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(CDec(Val(Trim(Me.lblDisplay.Text))), sMakeButtonLightSkyBlue, "den")
-                MakeButtonLightSkyBlue(sMakeButtonLightSkyBlue)
+            If sOtherUnitName <> "" Then
+                If btnden.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(Val(Trim(Me.lblDisplay.Text)), sOtherUnitName, "den")
+                MakeButtonLightSkyBlue(sOtherUnitName)
             End If
 
             MakeButtonWhite(btnden)
@@ -282,13 +282,13 @@ Partial Public Class frmPrireBex
                 End If
             End If
 
-            Dim sMakeButtonLightSkyBlue As String = ""
+            Dim sOtherUnitName As String = ""
             ' btntex is left out because it is the button being selected.
-            If btnNm.Enabled = False Then sMakeButtonLightSkyBlue = "Nm" Else If btnNeC.Enabled = False Then sMakeButtonLightSkyBlue = "NeC" Else If btnNel.Enabled = False Then sMakeButtonLightSkyBlue = "Nel" Else If btnNeK.Enabled = False Then sMakeButtonLightSkyBlue = "NeK" Else If btnNeW.Enabled = False Then sMakeButtonLightSkyBlue = "NeW" Else If btnden.Enabled = False Then sMakeButtonLightSkyBlue = "den" Else If btndtex.Enabled = False Then sMakeButtonLightSkyBlue = "dtex" Else sMakeButtonLightSkyBlue = ""
+            If btnNm.Enabled = False Then sOtherUnitName = "Nm" Else If btnNeC.Enabled = False Then sOtherUnitName = "NeC" Else If btnNel.Enabled = False Then sOtherUnitName = "Nel" Else If btnNeK.Enabled = False Then sOtherUnitName = "NeK" Else If btnNeW.Enabled = False Then sOtherUnitName = "NeW" Else If btnden.Enabled = False Then sOtherUnitName = "den" Else If btndtex.Enabled = False Then sOtherUnitName = "dtex" Else sOtherUnitName = ""
 
-            If sMakeButtonLightSkyBlue <> "" Then
-                If btntex.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(CDec(Val(Trim(Me.lblDisplay.Text))), sMakeButtonLightSkyBlue, "tex")
-                MakeButtonLightSkyBlue(sMakeButtonLightSkyBlue)
+            If sOtherUnitName <> "" Then
+                If btntex.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(Val(Trim(Me.lblDisplay.Text)), sOtherUnitName, "tex")
+                MakeButtonLightSkyBlue(sOtherUnitName)
             End If
 
             MakeButtonWhite(btntex)
@@ -322,13 +322,13 @@ Partial Public Class frmPrireBex
                 End If
             End If
 
-            Dim sMakeButtonLightSkyBlue As String = ""
+            Dim sOtherUnitName As String = ""
             ' btndtex is left out because it is the button being selected.
-            If btnNm.Enabled = False Then sMakeButtonLightSkyBlue = "Nm" Else If btnNeC.Enabled = False Then sMakeButtonLightSkyBlue = "NeC" Else If btnNel.Enabled = False Then sMakeButtonLightSkyBlue = "Nel" Else If btnNeK.Enabled = False Then sMakeButtonLightSkyBlue = "NeK" Else If btnNeW.Enabled = False Then sMakeButtonLightSkyBlue = "NeW" Else If btnden.Enabled = False Then sMakeButtonLightSkyBlue = "den" Else If btntex.Enabled = False Then sMakeButtonLightSkyBlue = "tex" Else sMakeButtonLightSkyBlue = ""
+            If btnNm.Enabled = False Then sOtherUnitName = "Nm" Else If btnNeC.Enabled = False Then sOtherUnitName = "NeC" Else If btnNel.Enabled = False Then sOtherUnitName = "Nel" Else If btnNeK.Enabled = False Then sOtherUnitName = "NeK" Else If btnNeW.Enabled = False Then sOtherUnitName = "NeW" Else If btnden.Enabled = False Then sOtherUnitName = "den" Else If btntex.Enabled = False Then sOtherUnitName = "tex" Else sOtherUnitName = ""
 
-            If sMakeButtonLightSkyBlue <> "" Then
-                If btndtex.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(CDec(Val(Trim(Me.lblDisplay.Text))), sMakeButtonLightSkyBlue, "dtex")
-                MakeButtonLightSkyBlue(sMakeButtonLightSkyBlue)
+            If sOtherUnitName <> "" Then
+                If btndtex.Enabled = True And Not Me.lblDisplay.Text = "0" And Me.lblDisplay.Text.Length <> 0 And Me.lblDisplay.ForeColor <> Color.Red Then ConvertCounts(Val(Trim(Me.lblDisplay.Text)), sOtherUnitName, "dtex")
+                MakeButtonLightSkyBlue(sOtherUnitName)
             End If
 
             MakeButtonWhite(btndtex)

@@ -159,8 +159,7 @@ Partial Public Class frmPrireBex
             ' DisplayError shrinks the font to 8.25 italic, so the normal 14 bold font is restored
             ' only when leaving the error state.
             If lblDisplay.ForeColor = Color.Red Then
-                Dim lblFont As New Font(lblDisplay.Font.FontFamily, 14, FontStyle.Bold)
-                lblDisplay.Font = lblFont
+                lblDisplay.Font = New Font(lblDisplay.Font.FontFamily, 14, FontStyle.Bold)
                 lblDisplay.ForeColor = Color.Black
             End If
             ' This must run before sCurrentGroup is cleared, because it is passed the group that
@@ -241,8 +240,7 @@ Partial Public Class frmPrireBex
     ''' </summary>
     Private Sub DisplayError(ByVal sError As String)
         Try
-            Dim lblFont As New Font(lblDisplay.Font.FontFamily, 8.25F, FontStyle.Bold Or FontStyle.Italic)
-            lblDisplay.Font = lblFont
+            lblDisplay.Font = New Font(lblDisplay.Font.FontFamily, 8.25F, FontStyle.Bold Or FontStyle.Italic)
             lblDisplay.ForeColor = System.Drawing.Color.Red
             lblDisplay.Text = Trim(sError)
         Catch ex As Exception

@@ -297,9 +297,7 @@ Partial Public Class frmPrireBex
             ' black 14 pt bold font so input is accepted again.
             If lblDisplay.ForeColor = Color.Red Then
 
-                Dim font As New Font(lblDisplay.Font.FontFamily, 14, FontStyle.Bold)
-
-                lblDisplay.Font = font
+                lblDisplay.Font = New Font(lblDisplay.Font.FontFamily, 14, FontStyle.Bold)
                 lblDisplay.ForeColor = Color.Black
             End If
 

@@ -528,7 +528,7 @@ Partial Public Class frmPrireBex
                 ElseIf CheckLblDisplayLength() Then
                     lblDisplay.Text = lblDisplay.Text & CType(sender, Button).Text
                 End If
-                If mnuDigitGrouping.Checked Then lblDisplay.Text = AddigitGrouping(RemoveDigitGrouping(lblDisplay.Text))
+                If mnuDigitGrouping.Checked Then lblDisplay.Text = AddDigitGrouping(RemoveDigitGrouping(lblDisplay.Text))
             End If
 
             lblDisplay.Focus()

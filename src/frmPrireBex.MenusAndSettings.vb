@@ -176,7 +176,7 @@ Partial Public Class frmPrireBex
             ' The item checks itself on click, so Checked already tells the wanted view.
             If Me.lblDisplay.ForeColor <> Color.Red Then
                 If mnuDigitGrouping.Checked Then
-                    Me.lblDisplay.Text = AddigitGrouping(RemoveDigitGrouping(Me.lblDisplay.Text))
+                    Me.lblDisplay.Text = AddDigitGrouping(RemoveDigitGrouping(Me.lblDisplay.Text))
                 Else
                     Me.lblDisplay.Text = RemoveDigitGrouping(Me.lblDisplay.Text)
                 End If
@@ -193,7 +193,7 @@ Partial Public Class frmPrireBex
     ''' in E notation (E+ or E-) or longer than 15 characters come back unchanged, and any failure
     ''' returns "0".
     ''' </summary>
-    Private Function AddigitGrouping(ByVal sValue As String) As String
+    Private Function AddDigitGrouping(ByVal sValue As String) As String
         Try
             Dim nfi As NumberFormatInfo
             ' A fresh en-US culture is built so the decimal point is always "." and its
@@ -493,9 +493,9 @@ Partial Public Class frmPrireBex
             ' The language is saved as the combo text, in the program's own folder, under
             ' LangSet/Language.
             Dim sLanguage As String = Trim(mnuLanguage.Text)
-            Dim sTempPathName As String
-            sTempPathName = System.Windows.Forms.Application.StartupPath & "\RCLangSet.ini"
-            INIWrite(sTempPathName, "LangSet", "Language", sLanguage)
+            Dim sIniPath As String
+            sIniPath = System.Windows.Forms.Application.StartupPath & "\RCLangSet.ini"
+            INIWrite(sIniPath, "LangSet", "Language", sLanguage)
         Catch ex As Exception
             DisplayError(ex.Message.ToString)
         End Try
@@ -505,15 +505,15 @@ Partial Public Class frmPrireBex
         Try
             Dim sLanguage As String
 
-            Dim FilePtr As String = System.Windows.Forms.Application.StartupPath & "\RCLangSet.ini"
+            Dim sIniPath As String = System.Windows.Forms.Application.StartupPath & "\RCLangSet.ini"
             ' With no settings file, the program starts in English. If the file has no Language
             ' key, the combo text becomes "".
-            If System.IO.File.Exists(FilePtr) = False Then
+            If System.IO.File.Exists(sIniPath) = False Then
                 mnuLanguage.Text = "English"
             Else
                 ' The section is spelled "LAngSet" here and "LangSet" when written. INI section
                 ' names are matched without regard to case, so both refer to the same section.
-                sLanguage = INIRead(FilePtr, "LAngSet", "Language")
+                sLanguage = INIRead(sIniPath, "LAngSet", "Language")
                 mnuLanguage.Text = sLanguage
             End If
         Catch ex As Exception
